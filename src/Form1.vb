@@ -1,0 +1,199 @@
+Imports System.ComponentModel
+Imports System.Net
+Imports System.Reflection.Emit
+Imports System.Text
+Imports System.Windows.Forms.VisualStyles.VisualStyleElement.ProgressBar
+Imports Microsoft.VisualBasic.ApplicationServices
+Imports Microsoft.Web.WebView2.Winforms
+Imports Microsoft.Web.WebView2.Core
+
+Public Class Form1
+    ''' <summary>
+    ''' BaseDirectory ends with a separator, so "wbap\..." can be appended directly.
+    ''' </summary>
+    Private PathExenya As String = AppDomain.CurrentDomain.BaseDirectory()
+    '--------------- URL List ----------------
+    Public Const URLnya As String = "https://public-services.example/parkiran_jalrenix"
+    Public Const URLmenu As String = "https://public-services.example/parkiran_jalrenix/app"
+
+    '--------------- limiter ----------------------
+    Private ReadOnly prng As New Random
+    Private Const minCH As Integer = 500
+    Private Const maxCH As Integer = 500
+
+    Private Const randCH As String =
+        "ABCDEFGHIJKLMNOPQRSTUVWXYZabcdefghijklmnopqrstuvwxyz0123456789~_-!^" ' <-- Available characters for random string
+
+    Public Event StartupNextInstance(sender As Object, e As StartupNextInstanceEventArgs)
+
+    Private Function RandomString() As String
+
+        Dim sb = New StringBuilder()
+        ' minCH equals maxCH and the upper bound of Next is exclusive, so the length is always
+        ' exactly 500.
+        Dim loopTo As Integer = prng.Next(minCH, maxCH + 1)
+        For cnt As Integer = 1 To loopTo
+            ' Next(0, Length) never returns Length, so the index always falls inside randCH.
+            sb.Append(randCH.Substring(prng.Next(0, randCH.Length), 1))
+        Next
+
+        Dim result As String = sb.ToString()
+        Return result
+    End Function
+
+    'loading
+    '---- membuat tampilan ---
+
+    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Me.WindowState = FormWindowState.Maximized
+        Me.BackgroundImageLayout = ImageLayout.Stretch
+        Timer1.Enabled = True
+        Timer1.Interval = 5000
+        Timer2.Enabled = True
+        '-------- menampilkan waktu running ------
+        WebView22.Source = New Uri(PathExenya & "wbap\loading.html")
+
+        Dim RandomNumber = RandomString()
+        ProgressBar1.Enabled = True
+        ' A fresh random string on every load makes each start URL distinct. "hh" is the 12-hour
+        ' clock, so 3 AM and 3 PM give the same hour suffix.
+        WebView21.Source = New Uri(URLnya + "/?" & RandomNumber + "&gocroot=" +
+                                   DateTime.Now.ToString("yyyyMMdd-hh") + "&vb_name=parkir_jalrenix&vb_ver=1.0&" & RandomNumber)
+        Me.TopMost = True
+    End Sub
+
+    Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
+
+
+        ' This check blocks the UI thread until the portal answers or the request times out. A 4xx
+        ' or 5xx status also throws inside UrlIsValid and counts as unreachable.
+        If UrlIsValid(URLnya) = True Then
+            WebView21.Visible = True
+            WebView21.Enabled = True
+            WebView22.Visible = False
+            WebView22.Enabled = False
+        Else
+
+            WebView22.Visible = True
+            WebView22.Enabled = True
+            '------------ loading index malfubction
+            WebView22.Source = New Uri(PathExenya + "wbap\index.html")
+            WebView21.Visible = False
+            WebView21.Enabled = False
+        End If
+    End Sub
+
+
+    Private Function UrlIsValid(ByVal url As String) As Boolean
+        Dim request As HttpWebRequest
+        Dim response As HttpWebResponse = Nothing
+        Try
+
+            request = WebRequest.CreateHttp(url)
+            response = CType(request.GetResponse(), HttpWebResponse)
+            Return True
+        Catch ex As Exception
+            Return False
+        Finally
+            If response IsNot Nothing Then
+                response.Close()
+            End If
+            ' Runs after every check, pass or fail, so the bottom marquee is hidden after the
+            ' first check.
+            ProgressBar2.Enabled = False
+            ProgressBar2.Visible = False
+        End Try
+    End Function
+
+
+    Private Sub MyApplication_StartupNextInstance(sender As Object, e As StartupNextInstanceEventArgs) Handles Me.StartupNextInstance
+        e.BringToForeground = True
+    End Sub
+
+
+    Private Sub WebView21_NavigationStarting(sender As Object, e As CoreWebView2NavigationStartingEventArgs) Handles WebView21.NavigationStarting
+
+        ProgressBar1.Value = 1
+
+    End Sub
+    Private Sub WebView21_NavigationCompleted(sender As Object, e As CoreWebView2NavigationCompletedEventArgs) Handles WebView21.NavigationCompleted
+
+        ProgressBar1.Value = 100
+        ' The menu starts disabled in the designer. Enabling it only here means CoreWebView2
+        ' exists before any menu item calls Navigate, which would otherwise fail on Nothing.
+        MenuStrip1.Enabled = True
+    End Sub
+    '=============CLICK 
+
+    Private Sub EXITToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EXITToolStripMenuItem.Click
+        End
+    End Sub
+
+    ''' <summary>
+    ''' A page opened here can be hidden again by the next timer tick if the portal check fails.
+    ''' </summary>
+    Private Sub LOGINToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles LOGINToolStripMenuItem.Click
+        WebView21.Enabled = True
+        WebView21.Visible = True
+        WebView21.CoreWebView2.Navigate("https://public-services.example/parkiran_jalrenix/app/login.php")
+    End Sub
+
+    Private Sub POSKELUARToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles POSKELUARToolStripMenuItem.Click
+
+        WebView21.Enabled = True
+        WebView21.Visible = True
+        WebView21.CoreWebView2.Navigate("https://public-services.example/parkiran_jalrenix/app/pos_keluar.php")
+    End Sub
+
+
+    Private Sub HomeToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles HomeToolStripMenuItem.Click
+        WebView21.Enabled = True
+        WebView21.Visible = True
+        WebView21.CoreWebView2.Navigate("https://public-services.example/parkiran_jalrenix/app/")
+    End Sub
+
+    Private Sub LogoutToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles LogoutToolStripMenuItem.Click
+        WebView21.Enabled = True
+        WebView21.Visible = True
+        WebView21.CoreWebView2.Navigate("https://public-services.example/parkiran_jalrenix/app/logout.php")
+    End Sub
+
+
+    Private Sub PosToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PosToolStripMenuItem.Click
+        WebView21.Enabled = True
+        WebView21.Visible = True
+        WebView21.CoreWebView2.Navigate("https://public-services.example/parkiran_jalrenix/app/laporan_parking.php")
+
+    End Sub
+
+    Private Sub LockScreenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles LockScreenToolStripMenuItem.Click
+        WebView21.Enabled = True
+        WebView21.Visible = True
+        WebView21.CoreWebView2.Navigate("https://public-services.example/parkiran_jalrenix/app/lockscreen.php")
+    End Sub
+
+    Private Sub UnlockscreenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles UnlockscreenToolStripMenuItem.Click
+        WebView21.Enabled = True
+        WebView21.Visible = True
+        WebView21.CoreWebView2.Navigate("https://public-services.example/parkiran_jalrenix/app/unlockscreen.php")
+    End Sub
+
+
+    Private Sub ChangePasswordToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ChangePasswordToolStripMenuItem.Click
+        WebView21.Enabled = True
+        WebView21.Visible = True
+        WebView21.CoreWebView2.Navigate("https://public-services.example/parkiran_jalrenix/app/profile_edit.php")
+    End Sub
+
+    Private Sub Timer2_Tick(sender As Object, e As EventArgs) Handles Timer2.Tick
+        ' Runs every 1000 ms. "WIB" is fixed text; the time shown is the machine's local clock.
+        Me.Text = "SOFTWARE PARKING JALRENIX  " + DateTime.Now.ToLongDateString + "  " + DateTime.Now.ToString("HH:mm:ss WIB")
+    End Sub
+
+    Private Sub CariNOPOLToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CariNOPOLToolStripMenuItem.Click
+        WebView21.Enabled = True
+        WebView21.Visible = True
+        WebView21.CoreWebView2.Navigate("https://public-services.example/parkiran_jalrenix/app/laporan_nopol.php")
+
+    End Sub
+End Class
