@@ -55,10 +55,9 @@ Public Class Form1
 
         Dim RandomNumber = RandomString()
         ProgressBar1.Enabled = True
-        ' A fresh random string on every load makes each start URL distinct. "hh" is the 12-hour
-        ' clock, so 3 AM and 3 PM give the same hour suffix.
+        ' A fresh random string on every load makes each start URL distinct.
         WebView21.Source = New Uri(URLnya + "/?" & RandomNumber + "&gocroot=" +
-                                   DateTime.Now.ToString("yyyyMMdd-hh") + "&vb_name=parkir_jalrenix&vb_ver=1.0&" & RandomNumber)
+                                   DateTime.Now.ToString("yyyyMMdd-HH") + "&vb_name=parkir_jalrenix&vb_ver=1.0&" & RandomNumber)
         Me.TopMost = True
     End Sub
 
