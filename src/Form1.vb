@@ -13,8 +13,9 @@ Public Class Form1
     ''' </summary>
     Private PathExenya As String = AppDomain.CurrentDomain.BaseDirectory()
     '--------------- URL List ----------------
-    Public Const URLnya As String = "https://public-services.example/parkiran_jalrenix"
-    Public Const URLmenu As String = "https://public-services.example/parkiran_jalrenix/app"
+    ' JALRENIX_URL points the kiosk at another portal, such as the stand-in in stubs/Portal.
+    Public Shared ReadOnly URLnya As String = If(Environment.GetEnvironmentVariable("JALRENIX_URL"), "https://public-services.example/parkiran_jalrenix")
+    Public Shared ReadOnly URLmenu As String = URLnya & "/app"
 
     '--------------- limiter ----------------------
     Private ReadOnly prng As New Random
@@ -134,54 +135,54 @@ Public Class Form1
     Private Sub LOGINToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles LOGINToolStripMenuItem.Click
         WebView21.Enabled = True
         WebView21.Visible = True
-        WebView21.CoreWebView2.Navigate("https://public-services.example/parkiran_jalrenix/app/login.php")
+        WebView21.CoreWebView2.Navigate(URLmenu & "/login.php")
     End Sub
 
     Private Sub POSKELUARToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles POSKELUARToolStripMenuItem.Click
 
         WebView21.Enabled = True
         WebView21.Visible = True
-        WebView21.CoreWebView2.Navigate("https://public-services.example/parkiran_jalrenix/app/pos_keluar.php")
+        WebView21.CoreWebView2.Navigate(URLmenu & "/pos_keluar.php")
     End Sub
 
 
     Private Sub HomeToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles HomeToolStripMenuItem.Click
         WebView21.Enabled = True
         WebView21.Visible = True
-        WebView21.CoreWebView2.Navigate("https://public-services.example/parkiran_jalrenix/app/")
+        WebView21.CoreWebView2.Navigate(URLmenu & "/")
     End Sub
 
     Private Sub LogoutToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles LogoutToolStripMenuItem.Click
         WebView21.Enabled = True
         WebView21.Visible = True
-        WebView21.CoreWebView2.Navigate("https://public-services.example/parkiran_jalrenix/app/logout.php")
+        WebView21.CoreWebView2.Navigate(URLmenu & "/logout.php")
     End Sub
 
 
     Private Sub PosToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PosToolStripMenuItem.Click
         WebView21.Enabled = True
         WebView21.Visible = True
-        WebView21.CoreWebView2.Navigate("https://public-services.example/parkiran_jalrenix/app/laporan_parking.php")
+        WebView21.CoreWebView2.Navigate(URLmenu & "/laporan_parking.php")
 
     End Sub
 
     Private Sub LockScreenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles LockScreenToolStripMenuItem.Click
         WebView21.Enabled = True
         WebView21.Visible = True
-        WebView21.CoreWebView2.Navigate("https://public-services.example/parkiran_jalrenix/app/lockscreen.php")
+        WebView21.CoreWebView2.Navigate(URLmenu & "/lockscreen.php")
     End Sub
 
     Private Sub UnlockscreenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles UnlockscreenToolStripMenuItem.Click
         WebView21.Enabled = True
         WebView21.Visible = True
-        WebView21.CoreWebView2.Navigate("https://public-services.example/parkiran_jalrenix/app/unlockscreen.php")
+        WebView21.CoreWebView2.Navigate(URLmenu & "/unlockscreen.php")
     End Sub
 
 
     Private Sub ChangePasswordToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ChangePasswordToolStripMenuItem.Click
         WebView21.Enabled = True
         WebView21.Visible = True
-        WebView21.CoreWebView2.Navigate("https://public-services.example/parkiran_jalrenix/app/profile_edit.php")
+        WebView21.CoreWebView2.Navigate(URLmenu & "/profile_edit.php")
     End Sub
 
     Private Sub Timer2_Tick(sender As Object, e As EventArgs) Handles Timer2.Tick
@@ -192,7 +193,7 @@ Public Class Form1
     Private Sub CariNOPOLToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CariNOPOLToolStripMenuItem.Click
         WebView21.Enabled = True
         WebView21.Visible = True
-        WebView21.CoreWebView2.Navigate("https://public-services.example/parkiran_jalrenix/app/laporan_nopol.php")
+        WebView21.CoreWebView2.Navigate(URLmenu & "/laporan_nopol.php")
 
     End Sub
 End Class

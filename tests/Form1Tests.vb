@@ -4,10 +4,27 @@ Imports Xunit
 
 Public Class Form1Tests
 
+    Private Shared ReadOnly PortalUrl As String = StartPortal()
+
+    ' The stand-in portal on a free port; nothing listens on the port it hands back as Closed.
+    Private Shared Closed As Integer
+
+    Private Shared Function StartPortal() As String
+        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        probe.Start()
+        Dim port = CType(probe.LocalEndpoint, Net.IPEndPoint).Port
+        probe.Stop()
+        Closed = port + 1
+        Dim server As New Thread(Sub() Portal.Portal.Main({port.ToString()})) With {.IsBackground = True}
+        server.Start()
+        Return "http://127.0.0.1:" & port & "/parkiran_jalrenix"
+    End Function
+
     ' Runs a test in an AppDomain whose base directory ends with a separator, as the exe's does and
     ' as Form1 expects; the one xunit gives a test has none. Form1 is shown as the program's start
     ' shows it, on the test's thread, which then pumps its messages.
-    Private Shared Sub InKiosk(test As Action(Of Form1))
+    Private Shared Sub InKiosk(portal As String, test As Action(Of Form1))
+        Environment.SetEnvironmentVariable("JALRENIX_URL", portal)
         Dim domain = AppDomain.CreateDomain("kiosk", Nothing, New AppDomainSetup With {
             .ApplicationBase = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c) & "/"})
         Try
@@ -19,11 +36,15 @@ Public Class Form1Tests
     End Sub
 
     Private Shared Sub RunInDomain()
-        SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
-        Using form As New Form1()
-            form.Show()
-            CType(AppDomain.CurrentDomain.GetData("test"), Action(Of Form1))(form)
-        End Using
+        Try
+            SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
+            Using form As New Form1()
+                form.Show()
+                CType(AppDomain.CurrentDomain.GetData("test"), Action(Of Form1))(form)
+            End Using
+        Catch ex As Exception ' xunit's assertion errors can't cross AppDomains; their text can
+            Throw New Exception(ex.ToString())
+        End Try
     End Sub
 
     Private Shared Function Until(condition As Func(Of Boolean), Optional seconds As Integer = 15) As Boolean
@@ -37,7 +58,7 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub StartShowsTheLoadingPageTopMostWithTheMenuDisabled()
-        InKiosk(Sub(form)
+        InKiosk(PortalUrl, Sub(form)
                     Assert.True(form.TopMost)
                     Assert.False(form.MenuStrip1.Enabled)
                     Assert.EndsWith("wbap/loading.html", form.WebView22.Source.AbsolutePath)
@@ -47,7 +68,7 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub LoadOpensTheStartPageAndEnablesTheMenu()
-        InKiosk(Sub(form)
+        InKiosk(PortalUrl, Sub(form)
                     Dim match = Regex.Match(form.WebView21.Source.OriginalString, "^" & Regex.Escape(Form1.URLnya) &
                         "/\?([A-Za-z0-9~_!^-]{500})&gocroot=(\d{8}-\d{2})&vb_name=parkir_jalrenix&vb_ver=1\.0&\1$")
                     Assert.True(match.Success, form.WebView21.Source.OriginalString)
@@ -59,9 +80,45 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub TitleShowsTheClock()
-        InKiosk(Sub(form)
+        InKiosk(PortalUrl, Sub(form)
                     Assert.True(Until(Function() form.Text.StartsWith("SOFTWARE PARKING JALRENIX  " & DateTime.Now.ToLongDateString & "  ")))
                     Assert.Matches("  \d\d:\d\d:\d\d WIB$", form.Text)
                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PortalCheckShowsThePortalOrTheMalfunctionPage()
+        InKiosk(PortalUrl, Sub(form)
+                               Assert.True(Until(Function() form.WebView21.Visible))
+                               Assert.False(form.WebView22.Visible)
+                               Assert.False(form.ProgressBar2.Visible)
+                           End Sub)
+        For Each down In {"http://127.0.0.1:" & Closed & "/parkiran_jalrenix", PortalUrl & "/missing"}
+            InKiosk(down, Sub(form)
+                              Assert.True(Until(Function() form.WebView22.Source.AbsolutePath.EndsWith("wbap/index.html")))
+                              Assert.True(form.WebView22.Visible)
+                              Assert.False(form.WebView21.Visible)
+                          End Sub)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub MenuItemsOpenTheirPortalPages()
+        InKiosk(PortalUrl, Sub(form)
+                               Assert.True(Until(Function() form.MenuStrip1.Enabled))
+                               For Each pair In New Dictionary(Of ToolStripMenuItem, String) From {
+                                   {form.HomeToolStripMenuItem, "/"}, {form.LOGINToolStripMenuItem, "/login.php"},
+                                   {form.LogoutToolStripMenuItem, "/logout.php"}, {form.POSKELUARToolStripMenuItem, "/pos_keluar.php"},
+                                   {form.PosToolStripMenuItem, "/laporan_parking.php"}, {form.CariNOPOLToolStripMenuItem, "/laporan_nopol.php"},
+                                   {form.ChangePasswordToolStripMenuItem, "/profile_edit.php"},
+                                   {form.LockScreenToolStripMenuItem, "/lockscreen.php"}, {form.UnlockscreenToolStripMenuItem, "/unlockscreen.php"}}
+                                   Dim page = "/parkiran_jalrenix/app" & pair.Value
+                                   form.WebView21.Visible = False
+                                   pair.Key.PerformClick()
+                                   Assert.True(form.WebView21.Visible, page)
+                                   Assert.True(Until(Function() form.WebView21.Text.Contains("page: " & page & vbLf)), form.WebView21.Text)
+                                   Assert.Equal(page, form.WebView21.Source.AbsolutePath)
+                               Next
+                           End Sub)
     End Sub
 End Class

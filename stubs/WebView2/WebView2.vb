@@ -41,7 +41,7 @@ Namespace Microsoft.Web.WebView2.WinForms
 
         ' Raised on the thread that started the navigation, through its synchronization context.
         Private Sub Loaded(sender As Object, e As DownloadStringCompletedEventArgs)
-            Text = If(e.Error Is Nothing, Regex.Replace(e.Result, "<[^>]*>", ""), e.Error.Message)
+            Text = If(e.Error Is Nothing, WebUtility.HtmlDecode(Regex.Replace(e.Result, "<[^>]*>", "")), e.Error.Message)
             Invalidate()
             If CoreWebView2 Is Nothing Then CoreWebView2 = New CoreWebView2(Me)
             RaiseEvent NavigationCompleted(Me, New CoreWebView2NavigationCompletedEventArgs())
