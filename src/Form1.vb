@@ -60,6 +60,7 @@ Public Class Form1
         WebView21.Source = New Uri(URLnya + "/?" & RandomNumber + "&gocroot=" +
                                    DateTime.Now.ToString("yyyyMMdd-HH") + "&vb_name=parkir_jalrenix&vb_ver=1.0&" & RandomNumber)
         Me.TopMost = True
+        AddHandler My.Application.StartupNextInstance, Sub(s, args) RaiseEvent StartupNextInstance(s, args)
     End Sub
 
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick

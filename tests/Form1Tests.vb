@@ -121,4 +121,20 @@ Public Class Form1Tests
                                Next
                            End Sub)
     End Sub
+
+    <Fact>
+    Public Sub SecondStartHandsOverToTheRunningInstance()
+        Dim exe = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c) & "/SOFTWAREPARKINGJALRENIX.exe"
+        Using first = Process.Start("mono", exe)
+            Try
+                Thread.Sleep(5000)
+                Using second = Process.Start("mono", exe)
+                    Assert.True(second.WaitForExit(20000))
+                End Using
+                Assert.False(first.HasExited)
+            Finally
+                If Not first.HasExited Then first.Kill()
+            End Try
+        End Using
+    End Sub
 End Class
