@@ -6,15 +6,15 @@ Public Class Form1Tests
 
     Private Shared ReadOnly PortalUrl As String = StartPortal()
 
-    ' The stand-in portal on a free port; nothing listens on the port it hands back as Closed.
-    Private Shared Closed As Integer
+    ' The stand-in portal runs on a free port; nothing listens on ClosedPort.
+    Private Shared ClosedPort As Integer
 
     Private Shared Function StartPortal() As String
         Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         probe.Start()
         Dim port = CType(probe.LocalEndpoint, Net.IPEndPoint).Port
         probe.Stop()
-        Closed = port + 1
+        ClosedPort = port + 1
         Dim server As New Thread(Sub() Portal.Portal.Main({port.ToString()})) With {.IsBackground = True}
         server.Start()
         Return "http://127.0.0.1:" & port & "/parkiran_jalrenix"
@@ -47,8 +47,8 @@ Public Class Form1Tests
         End Try
     End Sub
 
-    Private Shared Function Until(condition As Func(Of Boolean), Optional seconds As Integer = 15) As Boolean
-        Dim deadline = DateTime.Now.AddSeconds(seconds)
+    Private Shared Function Until(condition As Func(Of Boolean)) As Boolean
+        Dim deadline = DateTime.Now.AddSeconds(15)
         Do Until condition() OrElse DateTime.Now > deadline
             Application.DoEvents()
             Thread.Sleep(10)
@@ -93,7 +93,7 @@ Public Class Form1Tests
                                Assert.False(form.WebView22.Visible)
                                Assert.False(form.ProgressBar2.Visible)
                            End Sub)
-        For Each down In {"http://127.0.0.1:" & Closed & "/parkiran_jalrenix", PortalUrl & "/missing"}
+        For Each down In {"http://127.0.0.1:" & ClosedPort & "/parkiran_jalrenix", PortalUrl & "/missing"}
             InKiosk(down, Sub(form)
                               Assert.True(Until(Function() form.WebView22.Source.AbsolutePath.EndsWith("wbap/index.html")))
                               Assert.True(form.WebView22.Visible)
