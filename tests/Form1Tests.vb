@@ -116,7 +116,7 @@ Public Class Form1Tests
                                    form.WebView21.Visible = False
                                    pair.Key.PerformClick()
                                    Assert.True(form.WebView21.Visible, page)
-                                   Assert.True(Until(Function() form.WebView21.Text.Contains("page: " & page & vbLf)), form.WebView21.Text)
+                                   Assert.True(Until(Function() form.WebView21.Text.EndsWith("page: " & page)), form.WebView21.Text)
                                    Assert.Equal(page, form.WebView21.Source.AbsolutePath)
                                Next
                            End Sub)

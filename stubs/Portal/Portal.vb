@@ -18,8 +18,8 @@ Public Module Portal
             Dim context = listener.GetContext()
             Dim path = context.Request.Url.AbsolutePath
             Dim known = path.StartsWith(Root) AndAlso Pages.Contains(path.Substring(Root.Length))
-            Dim body = If(known, "<html><body><h1>Parking portal stand-in</h1>" & vbLf & "<p>page: " & path & "</p>" & vbLf &
-                "<p>query: " & WebUtility.HtmlEncode(context.Request.Url.Query) & "</p></body></html>", "not found")
+            Dim body = If(known, "<html><body><h1>Parking portal stand-in</h1>" & vbLf & "<p>query: " &
+                WebUtility.HtmlEncode(context.Request.Url.Query) & "</p>" & vbLf & "<p>page: " & path & "</p></body></html>", "not found")
             context.Response.StatusCode = If(known, 200, 404)
             Dim bytes = Encoding.UTF8.GetBytes(body)
             context.Response.ContentType = "text/html; charset=utf-8"
