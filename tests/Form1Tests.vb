@@ -6,6 +6,9 @@ Public Class Form1Tests
 
     Private Shared ReadOnly PortalUrl As String = StartPortal()
 
+    ' The test's folder, holding the built exe, with the final separator the exe's base directory has.
+    Private Shared ReadOnly Folder As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c) & "/"
+
     ' The stand-in portal runs on a free port; nothing listens on ClosedPort.
     Private Shared ClosedPort As Integer
 
@@ -25,8 +28,7 @@ Public Class Form1Tests
     ' shows it, on the test's thread, which then pumps its messages.
     Private Shared Sub InKiosk(portal As String, test As Action(Of Form1))
         Environment.SetEnvironmentVariable("JALRENIX_URL", portal)
-        Dim domain = AppDomain.CreateDomain("kiosk", Nothing, New AppDomainSetup With {
-            .ApplicationBase = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c) & "/"})
+        Dim domain = AppDomain.CreateDomain("kiosk", Nothing, New AppDomainSetup With {.ApplicationBase = Folder})
         Try
             domain.SetData("test", test)
             domain.DoCallBack(AddressOf RunInDomain)
@@ -124,7 +126,7 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub SecondStartHandsOverToTheRunningInstance()
-        Dim exe = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c) & "/SOFTWAREPARKINGJALRENIX.exe"
+        Dim exe = Folder & "SOFTWAREPARKINGJALRENIX.exe"
         Using first = Process.Start("mono", exe)
             Try
                 Thread.Sleep(5000)
