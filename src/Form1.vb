@@ -63,12 +63,13 @@ Public Class Form1
         AddHandler My.Application.StartupNextInstance, Sub(s, args) RaiseEvent StartupNextInstance(s, args)
     End Sub
 
-    Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
+    Private Async Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
 
 
-        ' This check blocks the UI thread until the portal answers or the request times out. A 4xx
-        ' or 5xx status also throws inside UrlIsValid and counts as unreachable.
-        If UrlIsValid(URLnya) = True Then
+        ' The request waits off the UI thread, and the timer pauses so that one check runs at a time.
+        ' A 4xx or 5xx status also throws inside UrlIsValid and counts as unreachable.
+        Timer1.Enabled = False
+        If Await UrlIsValid(URLnya) = True Then
             WebView21.Visible = True
             WebView21.Enabled = True
             WebView22.Visible = False
@@ -82,16 +83,17 @@ Public Class Form1
             WebView21.Visible = False
             WebView21.Enabled = False
         End If
+        Timer1.Enabled = True
     End Sub
 
 
-    Private Function UrlIsValid(ByVal url As String) As Boolean
+    Private Async Function UrlIsValid(ByVal url As String) As Task(Of Boolean)
         Dim request As HttpWebRequest
         Dim response As HttpWebResponse = Nothing
         Try
 
             request = WebRequest.CreateHttp(url)
-            response = CType(request.GetResponse(), HttpWebResponse)
+            response = CType(Await Task.Run(AddressOf request.GetResponse), HttpWebResponse)
             Return True
         Catch ex As Exception
             Return False

@@ -95,9 +95,26 @@ Public Class Form1Tests
                                Assert.False(form.WebView22.Visible)
                                Assert.False(form.ProgressBar2.Visible)
                            End Sub)
-        For Each down In {"http://127.0.0.1:" & ClosedPort & "/parkiran_jalrenix", PortalUrl & "/missing"}
+        ' Down, answering 404, and slow: taking the connection and closing it 3 s later with no answer.
+        Dim slow As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        slow.Start()
+        Call New Thread(Sub()
+                            Do
+                                Dim client = slow.AcceptTcpClient()
+                                Task.Delay(3000).ContinueWith(Sub(t) client.Close())
+                            Loop
+                        End Sub) With {.IsBackground = True}.Start()
+        For Each down In {"http://127.0.0.1:" & ClosedPort & "/parkiran_jalrenix", PortalUrl & "/missing",
+                          "http://127.0.0.1:" & CType(slow.LocalEndpoint, Net.IPEndPoint).Port & "/parkiran_jalrenix"}
             InKiosk(down, Sub(form)
-                              Assert.True(Until(Function() form.WebView22.Source.AbsolutePath.EndsWith("wbap/index.html")))
+                              ' The window keeps answering while a check waits on the portal.
+                              Dim last = DateTime.Now, longest = TimeSpan.Zero
+                              Assert.True(Until(Function()
+                                                    longest = If(DateTime.Now - last > longest, DateTime.Now - last, longest)
+                                                    last = DateTime.Now
+                                                    Return form.WebView22.Source.AbsolutePath.EndsWith("wbap/index.html")
+                                                End Function))
+                              Assert.True(longest < TimeSpan.FromSeconds(1), "froze for " & longest.ToString())
                               Assert.True(form.WebView22.Visible)
                               Assert.False(form.WebView21.Visible)
                           End Sub)
