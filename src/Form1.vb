@@ -32,14 +32,12 @@ Public Class Form1
         Dim sb = New StringBuilder()
         ' minCH equals maxCH and the upper bound of Next is exclusive, so the length is always
         ' exactly 500.
-        Dim loopTo As Integer = prng.Next(minCH, maxCH + 1)
-        For cnt As Integer = 1 To loopTo
+        For cnt As Integer = 1 To prng.Next(minCH, maxCH + 1)
             ' Next(0, Length) never returns Length, so the index always falls inside randCH.
             sb.Append(randCH.Substring(prng.Next(0, randCH.Length), 1))
         Next
 
-        Dim result As String = sb.ToString()
-        Return result
+        Return sb.ToString()
     End Function
 
     'loading
