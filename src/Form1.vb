@@ -52,11 +52,11 @@ Public Class Form1
         '-------- menampilkan waktu running ------
         WebView22.Source = New Uri(PathExenya & "wbap\loading.html")
 
-        Dim RandomNumber = RandomString()
+        Dim RandomChars = RandomString()
         ProgressBar1.Enabled = True
         ' A fresh random string on every load makes each start URL distinct.
-        WebView21.Source = New Uri(URLnya + "/?" & RandomNumber + "&gocroot=" +
-                                   DateTime.Now.ToString("yyyyMMdd-HH") + "&vb_name=parkir_jalrenix&vb_ver=1.0&" & RandomNumber)
+        WebView21.Source = New Uri(URLnya + "/?" & RandomChars + "&gocroot=" +
+                                   DateTime.Now.ToString("yyyyMMdd-HH") + "&vb_name=parkir_jalrenix&vb_ver=1.0&" & RandomChars)
         Me.TopMost = True
         AddHandler My.Application.StartupNextInstance, Sub(s, args) RaiseEvent StartupNextInstance(s, args)
     End Sub
