@@ -110,8 +110,9 @@ Public Class Form1Tests
                               ' The window keeps answering while a check waits on the portal.
                               Dim last = DateTime.Now, longest = TimeSpan.Zero
                               Assert.True(Until(Function()
-                                                    longest = If(DateTime.Now - last > longest, DateTime.Now - last, longest)
-                                                    last = DateTime.Now
+                                                    Dim now = DateTime.Now
+                                                    If now - last > longest Then longest = now - last
+                                                    last = now
                                                     Return form.WebView22.Source.AbsolutePath.EndsWith("wbap/index.html")
                                                 End Function))
                               Assert.True(longest < TimeSpan.FromSeconds(1), "froze for " & longest.ToString())
